@@ -42,8 +42,8 @@ Public Class Form1
     Public Function GetFileNameParts(ByVal NameOfFile As String, ByVal PartOfNameWanted As FileNamePart) As String
 
         Dim retstr As String = ""
-        ' With no backslash, j is -1, so the whole string is the name and the directory is empty.
-        Dim j As Integer = NameOfFile.LastIndexOf("\")
+        ' With no "\" or "/", j is -1, so the whole string is the name and the directory is empty.
+        Dim j As Integer = NameOfFile.LastIndexOfAny({"\"c, "/"c})
 
         Dim namefile As String = NameOfFile.Substring(j + 1)
         Dim namedir As String = NameOfFile.Substring(0, j + 1)

@@ -115,9 +115,8 @@ Public Class Form1
 
             Dim retval As Double
             Try
-                ' Shell is called without Wait, so it returns the process ID once the tool has
-                ' started.
-                retval = Shell(strRunStr, AppWinStyle.NormalFocus)
+                ' Shell waits until the tool has ended, so its doomhack.exe is there to be checked.
+                retval = Shell(strRunStr, AppWinStyle.NormalFocus, True)
             Catch ex As Exception
                 MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try

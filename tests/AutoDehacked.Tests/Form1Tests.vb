@@ -16,6 +16,18 @@ Public Class Form1Tests
         Return form
     End Function
 
+    ' Chooses the patch in the list, clicks Process and returns what the exe named after it holds.
+    Private Function Process(ByVal patch As String, ByVal quotes As Boolean) As String
+        Dim output As String = Path.Combine(AppDir, Path.GetFileNameWithoutExtension(patch) + ".exe")
+        Created.Add(output)
+        Using form As Form1 = ShowForm()
+            form.chkQuotes.Checked = quotes
+            form.lvFiles.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = patch).Selected = True
+            form.btnProcess.PerformClick()
+        End Using
+        Return File.ReadAllText(output)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each name As String In Created
             File.Delete(name)
@@ -47,5 +59,24 @@ Public Class Form1Tests
             Assert.Equal("", form.GetFileNameParts("my.mod.deh", Form1.FileNamePart.Path))
             Assert.Equal("my.mod", form.GetFileNameParts("my.mod.deh", Form1.FileNamePart.NameNoExt))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProcessWritesThePatchedExeNamedAfterThePatch()
+        Put("DOOM2.EXE", "GAME")
+        Put("aliens.deh", "ALIENS")
+        Put("batman.deh", "BATMAN")
+        Assert.Equal("GAMEALIENS", Process("aliens.deh", False))
+        Assert.False(File.Exists(Path.Combine(AppDir, "doomhack.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub ProcessPrefersDoomExeAndQuotesNamesWithSpaces()
+        Put("DOOM.EXE", "DOOM")
+        Put("DOOM2.EXE", "DOOM2")
+        Put("aliens.deh", "ALIENS")
+        Put("my mod.deh", "MOD")
+        Assert.Equal("DOOMALIENS", Process("aliens.deh", False))
+        Assert.Equal("DOOMMOD", Process("my mod.deh", True))
     End Sub
 End Class

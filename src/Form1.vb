@@ -119,6 +119,7 @@ Public Class Form1
                 retval = Shell(strRunStr, AppWinStyle.NormalFocus, True)
             Catch ex As Exception
                 MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
             End Try
 
             ' The patched output is expected as doomhack.exe in the app folder.

@@ -47,7 +47,6 @@ Public Class Form1
 
         Dim namefile As String = NameOfFile.Substring(j + 1)
         Dim namedir As String = NameOfFile.Substring(0, j + 1)
-        Dim namedirfile As String = namedir + namefile
 
         ' The last dot splits name from extension, e.g. C:\g\aliens.deh gives Path C:\g\, Name
         ' aliens.deh, Extension deh, NameNoExt aliens. A name with no dot leaves j at -1, and
@@ -113,10 +112,9 @@ Public Class Form1
             ' passed by bare file name and resolve against this folder.
             My.Computer.FileSystem.CurrentDirectory = appDirectoryPath
 
-            Dim retval As Double
             Try
                 ' Shell waits until the tool has ended, so its doomhack.exe is there to be checked.
-                retval = Shell(strRunStr, AppWinStyle.NormalFocus, True)
+                Shell(strRunStr, AppWinStyle.NormalFocus, True)
             Catch ex As Exception
                 MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
